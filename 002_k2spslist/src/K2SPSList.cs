@@ -1641,6 +1641,40 @@ namespace k2spslist {
             return ((string)(results[0]));
         }
     }
+    
+    /// <remarks/>
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="SourceCode")]
+    public enum SPListTemplateType {
+        
+        /// <remarks/>
+        GenericList,
+        
+        /// <remarks/>
+        DocumentLibrary,
+        
+        /// <remarks/>
+        Tasks,
+    }
+    
+    /// <remarks/>
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="SourceCode")]
+    public enum SPFieldType {
+        
+        /// <remarks/>
+        Text,
+        
+        /// <remarks/>
+        Note,
+        
+        /// <remarks/>
+        Number,
+        
+        /// <remarks/>
+        DateTime,
+        
+        /// <remarks/>
+        Boolean,
+    }
 }
 
 #pragma warning restore 1591

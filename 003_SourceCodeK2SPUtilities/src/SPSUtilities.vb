@@ -305,7 +305,7 @@ Public Class SPSUtilities
 
         Try
             Dim strResults As String
-            Dim ws As New SourceCode.K2SPUtilities.K2SpsList.K2SPSList
+            Dim ws As New Global.k2spslist.K2SPSList
             Dim strMessage As String = ""
             Dim strWebServiceURL As String = ""
             Dim arrNewDoc As New ArrayList
@@ -352,7 +352,7 @@ Public Class SPSUtilities
 
         Try
             Dim strResults As String
-            Dim ws As New SourceCode.K2SPUtilities.K2SpsList.K2SPSList
+            Dim ws As New Global.k2spslist.K2SPSList
             Dim strMessage As String = ""
             Dim strWebServiceURL As String = ""
             Dim arrNewDoc As New ArrayList

@@ -998,4 +998,38 @@ Namespace K2SpsList
         End Function
     End Class
     
+    '''<remarks/>
+    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="SourceCode")>  _
+    Public Enum SPListTemplateType
+        
+        '''<remarks/>
+        GenericList
+        
+        '''<remarks/>
+        DocumentLibrary
+        
+        '''<remarks/>
+        Tasks
+    End Enum
+    
+    '''<remarks/>
+    <System.Xml.Serialization.XmlTypeAttribute([Namespace]:="SourceCode")>  _
+    Public Enum SPFieldType
+        
+        '''<remarks/>
+        Text
+        
+        '''<remarks/>
+        Note
+        
+        '''<remarks/>
+        Number
+        
+        '''<remarks/>
+        DateTime
+        
+        '''<remarks/>
+        [Boolean]
+    End Enum
+    
 End Namespace

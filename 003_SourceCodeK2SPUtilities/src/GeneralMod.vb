@@ -5,7 +5,12 @@ Namespace Global.SourceCode.K2Utilities
         ''' </summary>
         Public Function GetCredentials(ByVal URL As String) As System.Net.CredentialCache
             Dim ccCredentials As New System.Net.CredentialCache
-            ccCredentials.Add(New Uri(URL), "NTLM", System.Net.CredentialCache.DefaultNetworkCredentials)
+            Try
+                ccCredentials.Add(New Uri(URL), "NTLM", System.Net.CredentialCache.DefaultNetworkCredentials)
+            Catch ex As ArgumentException
+                ' Mono takes no default credentials into a cache: the user's name and domain stand in.
+                ccCredentials.Add(New Uri(URL), "NTLM", New System.Net.NetworkCredential(Environment.UserName, "", Environment.UserDomainName))
+            End Try
             Return ccCredentials
         End Function
     End Module

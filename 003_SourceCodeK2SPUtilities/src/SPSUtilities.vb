@@ -396,6 +396,41 @@ Label1:
     End Function
 
     ''' <summary>
+    ''' The site templates that the server offers for a site, each with its title and the name that
+    ''' CreateWorkSpace and SetWsTemplate take.
+    ''' </summary>
+    Public Function GetSiteTemplates(ByVal SharepointServerURL As String, ByVal SiteURL As String) As Templates
+        Dim strResults As String = ""
+        Dim ws As New Global.k2spslist.K2SPSList
+        Dim strWebServiceURL As String = ""
+
+        If SharepointServerURL.Trim.EndsWith("/") = True Then
+            strWebServiceURL = SharepointServerURL.Trim() & WEBSERVICEPART
+        Else
+            strWebServiceURL = SharepointServerURL.Trim() & "/" & WEBSERVICEPART
+        End If
+
+        ws.Url = strWebServiceURL
+        ws.Credentials = GetCredentials(SharepointServerURL)
+
+        Dim strTemplates As String = ws.GetSiteTemplates(SiteURL, strResults)
+        If IsNothing(strTemplates) Then
+            Throw New Exception(strResults)
+        End If
+
+        Dim xDoc As New XmlDocument
+        xDoc.LoadXml(strTemplates)
+        Dim oTemplates As New Templates
+        For Each xTemplate As XmlNode In xDoc.SelectNodes("//Template")
+            Dim oTemplate As New Template
+            oTemplate.Title = xTemplate.Attributes("Title").Value
+            oTemplate.WebTemplate = xTemplate.Attributes("Name").Value
+            oTemplates.Add(oTemplate)
+        Next
+        Return oTemplates
+    End Function
+
+    ''' <summary>
     ''' Up to 11 attempts, 500 ms apart (about 5 seconds); after the last failure the error is
     ''' dropped. A missing file raises nothing.
     ''' </summary>

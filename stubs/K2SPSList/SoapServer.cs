@@ -58,7 +58,12 @@ namespace K2SPSListStub
                 HttpListenerContext context;
                 try { context = listener.GetContext(); }
                 catch (Exception) { return; }
-                ThreadPool.QueueUserWorkItem(_ => Answer(context));
+                ThreadPool.QueueUserWorkItem(_ =>
+                {
+                    // A caller that went away ends its own request, not the server.
+                    try { Answer(context); }
+                    catch (Exception) { context.Response.Abort(); }
+                });
             }
         }
 

@@ -129,12 +129,21 @@ namespace K2SPSListStub
             return document;
         }
 
+        /// <summary>The file name of a file URL inside the site, with the folder it must lie in.</summary>
+        private static string FileIn(Site site, string fileUrl, out string folder)
+        {
+            string path = PathIn(site, fileUrl);
+            int slash = path.LastIndexOf('/');
+            folder = slash < 0 ? "" : FolderIn(site, path.Substring(0, slash));
+            return path.Substring(slash + 1);
+        }
+
         private Document DocumentAt(string siteUrl, string fileUrl)
         {
             Site site = SiteAt(siteUrl);
-            string path = PathIn(site, fileUrl);
-            int slash = path.LastIndexOf('/');
-            return DocumentIn(site, slash < 0 ? "" : FolderIn(site, path.Substring(0, slash)), path.Substring(slash + 1));
+            string folder;
+            string name = FileIn(site, fileUrl, out folder);
+            return DocumentIn(site, folder, name);
         }
 
         private Document DocumentAt(string siteUrl, string folderUrl, string fileName)
@@ -229,9 +238,9 @@ namespace K2SPSListStub
             return Done(ref ErrorMessage, () =>
             {
                 Site target = SiteAt(SiteUrl);
-                string path = PathIn(target, FileUrl);
-                int slash = path.LastIndexOf('/');
-                Store(target, slash < 0 ? "" : FolderIn(target, path.Substring(0, slash)), path.Substring(slash + 1), oByte, overWrite);
+                string folder;
+                string name = FileIn(target, FileUrl, out folder);
+                Store(target, folder, name, oByte, overWrite);
             });
         }
 

@@ -56,29 +56,50 @@ namespace K2Base64
 		public byte[] FileToByteArray(string FileName)
 		{
 			byte[] FileToByteArray = null;
-			System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read);
-			// The checked casts throw OverflowException for files longer than int.MaxValue bytes.
-			FileToByteArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
-			long lngReadCount = MyStream.Read(FileToByteArray, 0, checked((int) MyStream.Length));
-			MyStream.Close();
+			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read))
+			{
+				// The checked casts throw OverflowException for files longer than int.MaxValue bytes.
+				FileToByteArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
+				long lngReadCount = ReadAll(MyStream, FileToByteArray);
+				MyStream.Close();
+			}
 			return FileToByteArray;
+		}
+		/// <summary>
+		/// Reads until the buffer is full, as one Read may return fewer bytes; a stream that ends
+		/// sooner throws EndOfStreamException.
+		/// </summary>
+		private static long ReadAll(System.IO.FileStream MyStream, byte[] Buffer)
+		{
+			int intReadCount = 0;
+			while (intReadCount < Buffer.Length) {
+				int intRead = MyStream.Read(Buffer, intReadCount, Buffer.Length - intReadCount);
+				if (intRead == 0) throw new System.IO.EndOfStreamException();
+				intReadCount += intRead;
+			}
+			return intReadCount;
 		}
 		public object ByteArrayToFile(ref byte[] inArray, string FileName)
 		{
 			object ByteArrayToFile = null;
 			//inArray expands in UBound property
-			System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write);
-			MyStream.Write(inArray, 0, inArray.Length);
-			MyStream.Close();
+			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write))
+			{
+				MyStream.Write(inArray, 0, inArray.Length);
+				MyStream.Close();
+			}
 			return ByteArrayToFile;
 		}
 		public string EncodeFileToBase64(string FileName)
 		{
 			string EncodeFileToBase64 = null;
-			System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read);
-			byte[] strArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
-			long lngReadCount = MyStream.Read(strArray, 0, checked((int) MyStream.Length));
-			MyStream.Close();
+			byte[] strArray;
+			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read))
+			{
+				strArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
+				long lngReadCount = ReadAll(MyStream, strArray);
+				MyStream.Close();
+			}
 			EncodeFileToBase64 = EncodeBase64(ref  strArray);
 			vEncodedString = EncodeFileToBase64.ToString();
 			return EncodeFileToBase64;
@@ -89,9 +110,11 @@ namespace K2Base64
 			object DecodeBase64ToFile = null;
 			// CreateNew throws if the file already exists. Decoding runs first, so input that is
 			// not valid Base64 throws before any file is created.
-			System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.CreateNew, System.IO.FileAccess.Write);
-			MyStream.Write(DataBuffer, 0, DataBuffer.Length);
-			MyStream.Close();
+			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.CreateNew, System.IO.FileAccess.Write))
+			{
+				MyStream.Write(DataBuffer, 0, DataBuffer.Length);
+				MyStream.Close();
+			}
 			return DecodeBase64ToFile;
 		}
 		[Guid("33236B7F-4115-4861-B6C5-B4232E0F51F7")]

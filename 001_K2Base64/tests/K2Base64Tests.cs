@@ -45,6 +45,27 @@ namespace K2Base64.Tests
         }
 
         [Fact]
+        public void ByteArrayToFile_AFailedWriteLeavesTheFileFreeForTheNext()
+        {
+            string file = Path.Combine(folder, "data.bin");
+            byte[] none = null, bytes = { 9, 8, 7 };
+            Assert.Throws<NullReferenceException>(() => codec.ByteArrayToFile(ref none, file));
+            codec.ByteArrayToFile(ref bytes, file);
+            Assert.Equal(bytes, File.ReadAllBytes(file));
+        }
+
+        [Fact]
+        public void FileToByteArray_AndEncodeFileToBase64_AFileTooLargeThrowsAndLeavesTheFileFree()
+        {
+            string file = Path.Combine(folder, "large.bin");
+            using (FileStream stream = File.Create(file)) stream.SetLength(int.MaxValue + 1L);
+            Assert.Throws<OverflowException>(() => codec.FileToByteArray(file));
+            using (File.Open(file, FileMode.Open, FileAccess.Write)) { }
+            Assert.Throws<OverflowException>(() => codec.EncodeFileToBase64(file));
+            using (File.Open(file, FileMode.Open, FileAccess.Write)) { }
+        }
+
+        [Fact]
         public void EncodeFileToBase64_EncodesTheFileAndKeepsItInEncodedString()
         {
             string file = Path.Combine(folder, "text.txt");

@@ -75,12 +75,12 @@ Public Class SPSUtilities
         ' trailing slash.
         strWorkSpaceURL = strWorkSpaceURL & "/Default.aspx"
         sb.Append("<ListItems>")
-        sb.Append("<Item Name=""Title"" Description="""">" & strTitle & "</Item>")
-        sb.Append("<Item Name=""Task Link"" Description=""Task Item"">" & strTaskItemURL & "</Item>")
-        sb.Append("<Item Name=""Workspace"" Description=""Document Workspace"">" & strWorkSpaceURL & "</Item>")
-        sb.Append("<Item Name=""K2.net Process"" Description="""">" & strProcessName.Trim & "</Item>")
-        sb.Append("<Item Name=""K2.net Activity"" Description="""">" & strActivityName.Trim & "</Item>")
-        sb.Append("<Item Name=""Priority"" Description="""">" & strPriority & "</Item>")
+        sb.Append("<Item Name=""Title"" Description="""">" & System.Security.SecurityElement.Escape(strTitle) & "</Item>")
+        sb.Append("<Item Name=""Task Link"" Description=""Task Item"">" & System.Security.SecurityElement.Escape(strTaskItemURL) & "</Item>")
+        sb.Append("<Item Name=""Workspace"" Description=""Document Workspace"">" & System.Security.SecurityElement.Escape(strWorkSpaceURL) & "</Item>")
+        sb.Append("<Item Name=""K2.net Process"" Description="""">" & System.Security.SecurityElement.Escape(strProcessName.Trim) & "</Item>")
+        sb.Append("<Item Name=""K2.net Activity"" Description="""">" & System.Security.SecurityElement.Escape(strActivityName.Trim) & "</Item>")
+        sb.Append("<Item Name=""Priority"" Description="""">" & System.Security.SecurityElement.Escape(strPriority) & "</Item>")
         sb.Append("<Item Name=""Assigned To"" Description="""">" & IntUserID & "</Item>")
         sb.Append("</ListItems>")
         strXmlTask = sb.ToString()
@@ -177,17 +177,22 @@ Public Class SPSUtilities
                                 Else
                                     conn.Open(strServerName)
                                 End If
-                                ' CInt throws OverflowException for process instance IDs above
-                                ' Int32.MaxValue.
-                                Dim strViewFlowData As String = conn.ViewProcessInstance(CInt(ProcInstID))
-                                If strViewFlowData.Trim.Length > 0 Then
-                                    ' EncodeName escapes characters not allowed in XML names as
-                                    ' _xHHHH_ sequences, so readers must decode with
-                                    ' XmlConvert.DecodeName.
-                                    drXml.InnerText = xmlconversion.EncodeName(strViewFlowData)
-                                Else
-                                    drXml.InnerText = ""
-                                End If
+                                ' The opened connection is closed again, also when the view call throws.
+                                Try
+                                    ' CInt throws OverflowException for process instance IDs above
+                                    ' Int32.MaxValue.
+                                    Dim strViewFlowData As String = conn.ViewProcessInstance(CInt(ProcInstID))
+                                    If strViewFlowData.Trim.Length > 0 Then
+                                        ' EncodeName escapes characters not allowed in XML names as
+                                        ' _xHHHH_ sequences, so readers must decode with
+                                        ' XmlConvert.DecodeName.
+                                        drXml.InnerText = xmlconversion.EncodeName(strViewFlowData)
+                                    Else
+                                        drXml.InnerText = ""
+                                    End If
+                                Finally
+                                    conn.Close()
+                                End Try
                                 conn = Nothing
                                 objProperty = Nothing
                             Else
@@ -235,6 +240,7 @@ Public Class SPSUtilities
             If Not rKey Is Nothing Then
                 ' strIEPath is left unchanged when the registry key is absent.
                 strIEPath = rKey.GetValue("Path", "") & "\IEXPLORE.EXE"
+                rKey.Close()
             End If
             If strTempPath.Trim.Length > 0 Then
                 ' A trailing backslash is added so the file name can be appended directly.

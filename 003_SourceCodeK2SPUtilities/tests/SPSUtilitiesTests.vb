@@ -46,6 +46,14 @@ Public Class SPSUtilitiesTests
     End Sub
 
     <Fact>
+    Public Sub CreateTaskXML_KeepsAmpersandsAndLessThanSignsAsText()
+        Dim doc As New XmlDocument()
+        doc.LoadXml(utils.CreateTaskXML("Q&A for items < 5", "http://srv/ws", "http://srv/task?id=1&list=2", "High", 7, "Open", "Proc", "Act"))
+        Assert.Equal("Q&A for items < 5", doc.SelectSingleNode("//Item[@Name='Title']").InnerText)
+        Assert.Equal("http://srv/task?id=1&list=2", doc.SelectSingleNode("//Item[@Name='Task Link']").InnerText)
+    End Sub
+
+    <Fact>
     Public Sub UpdateDocumentWithView_FillsTheK2FieldsUnderTheFormRoot()
         Dim xml As String = utils.UpdateDocumentWithView(Form, "View1", "12_34", 5)
         Assert.Equal("View1", K2Field(xml, "DocumentView"))

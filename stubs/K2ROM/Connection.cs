@@ -23,6 +23,11 @@ namespace SourceCode.K2ROM
             Open(Server);
         }
 
+        public void Close()
+        {
+            server = null;
+        }
+
         /// <summary>
         /// The view flow of a process instance; "" for an id below 1, which no instance has.
         /// </summary>

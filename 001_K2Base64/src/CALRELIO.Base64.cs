@@ -60,7 +60,7 @@ namespace K2Base64
 			{
 				// The checked casts throw OverflowException for files longer than int.MaxValue bytes.
 				FileToByteArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
-				long lngReadCount = ReadAll(MyStream, FileToByteArray);
+				ReadAll(MyStream, FileToByteArray);
 				MyStream.Close();
 			}
 			return FileToByteArray;
@@ -69,7 +69,7 @@ namespace K2Base64
 		/// Reads until the buffer is full, as one Read may return fewer bytes; a stream that ends
 		/// sooner throws EndOfStreamException.
 		/// </summary>
-		private static long ReadAll(System.IO.FileStream MyStream, byte[] Buffer)
+		private static void ReadAll(System.IO.FileStream MyStream, byte[] Buffer)
 		{
 			int intReadCount = 0;
 			while (intReadCount < Buffer.Length) {
@@ -77,7 +77,6 @@ namespace K2Base64
 				if (intRead == 0) throw new System.IO.EndOfStreamException();
 				intReadCount += intRead;
 			}
-			return intReadCount;
 		}
 		public object ByteArrayToFile(ref byte[] inArray, string FileName)
 		{
@@ -97,7 +96,7 @@ namespace K2Base64
 			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read))
 			{
 				strArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
-				long lngReadCount = ReadAll(MyStream, strArray);
+				ReadAll(MyStream, strArray);
 				MyStream.Close();
 			}
 			EncodeFileToBase64 = EncodeBase64(ref  strArray);

@@ -24,9 +24,7 @@ namespace K2Base64
 		{
 			get
 			{
-				string functionReturnValue = null;
-				functionReturnValue = vEncodedString;
-				return functionReturnValue;
+				return vEncodedString;
 			}
 		}
 		
@@ -38,20 +36,17 @@ namespace K2Base64
 			while (! ((arraySize % 4) == 0)) {
 				arraySize = arraySize + (4 - (arraySize % 4));
 			}
-			//arraySize doesn't expand in UBound property
-			char[] outArray = new char[checked((int) ((arraySize - 1) + 1))];
+			char[] outArray = new char[checked((int) arraySize)];
 			// Convert the binary input into Base64 output.  
 			System.Convert.ToBase64CharArray(inArray, 0, inArray.Length, outArray, 0);
-			EncodeBase64 = (new String(outArray));
-			vEncodedString = EncodeBase64.ToString();
+			EncodeBase64 = new String(outArray);
+			vEncodedString = EncodeBase64;
 			//Return the output.
-			return EncodeBase64.ToString();
+			return EncodeBase64;
 		}
 		public byte[] DecodeBase64(string StringToDecode)
 		{
-			byte[] DecodeBase64 = null;
-			DecodeBase64 = System.Convert.FromBase64String(StringToDecode);
-			return DecodeBase64;
+			return System.Convert.FromBase64String(StringToDecode);
 		}
 		public byte[] FileToByteArray(string FileName)
 		{
@@ -59,7 +54,7 @@ namespace K2Base64
 			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read))
 			{
 				// The checked casts throw OverflowException for files longer than int.MaxValue bytes.
-				FileToByteArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
+				FileToByteArray = new byte[checked((int) MyStream.Length)];
 				ReadAll(MyStream, FileToByteArray);
 				MyStream.Close();
 			}
@@ -80,33 +75,30 @@ namespace K2Base64
 		}
 		public object ByteArrayToFile(ref byte[] inArray, string FileName)
 		{
-			object ByteArrayToFile = null;
-			//inArray expands in UBound property
 			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Create, System.IO.FileAccess.Write))
 			{
 				MyStream.Write(inArray, 0, inArray.Length);
 				MyStream.Close();
 			}
-			return ByteArrayToFile;
+			return null;
 		}
 		public string EncodeFileToBase64(string FileName)
 		{
 			string EncodeFileToBase64 = null;
-			byte[] strArray;
+			byte[] byteArray;
 			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read))
 			{
-				strArray = new byte[checked((int) ((MyStream.Length - 1) + 1))];
-				ReadAll(MyStream, strArray);
+				byteArray = new byte[checked((int) MyStream.Length)];
+				ReadAll(MyStream, byteArray);
 				MyStream.Close();
 			}
-			EncodeFileToBase64 = EncodeBase64(ref  strArray);
-			vEncodedString = EncodeFileToBase64.ToString();
+			EncodeFileToBase64 = EncodeBase64(ref byteArray);
+			vEncodedString = EncodeFileToBase64;
 			return EncodeFileToBase64;
 		}
 		public object DecodeBase64ToFile(string InputString, string FileName)
 		{
 			byte[] DataBuffer = DecodeBase64(InputString);
-			object DecodeBase64ToFile = null;
 			// CreateNew throws if the file already exists. Decoding runs first, so input that is
 			// not valid Base64 throws before any file is created.
 			using (System.IO.FileStream MyStream = new System.IO.FileStream(FileName, System.IO.FileMode.CreateNew, System.IO.FileAccess.Write))
@@ -114,7 +106,7 @@ namespace K2Base64
 				MyStream.Write(DataBuffer, 0, DataBuffer.Length);
 				MyStream.Close();
 			}
-			return DecodeBase64ToFile;
+			return null;
 		}
 		[Guid("33236B7F-4115-4861-B6C5-B4232E0F51F7")]
 		public interface _K2Base64

@@ -107,8 +107,6 @@ Public Class SPSUtilities
     Private Function UpdateDocumentWithViewInternal(ByVal strXMLString As String, ByVal strView As String, ByVal strSerialNo As String, _
                 ByVal ProcInstID As Long, ByVal ConnectionString As String, ByVal DestUserName As String, _
                 ByVal ShowViewFlowLink As Boolean, ByVal UseCachedViewFlowData As Boolean) As String
-        Dim objProperty As SourceCode.K2ROM.ServerItem
-
         Dim doc As New XmlDocument()
         Dim drXml As XmlNode
         Dim x As XmlNode
@@ -194,7 +192,6 @@ Public Class SPSUtilities
                                     conn.Close()
                                 End Try
                                 conn = Nothing
-                                objProperty = Nothing
                             Else
                                 drXml.InnerText = ""
                             End If
@@ -312,9 +309,7 @@ Public Class SPSUtilities
         Try
             Dim strResults As String
             Dim ws As New Global.k2spslist.K2SPSList
-            Dim strMessage As String = ""
             Dim strWebServiceURL As String = ""
-            Dim arrNewDoc As New ArrayList
 
             ' Ensures exactly one slash between the server URL and the service path.
             If SharepointServerURL.Trim.EndsWith("/") = True Then
@@ -359,9 +354,7 @@ Public Class SPSUtilities
         Try
             Dim strResults As String
             Dim ws As New Global.k2spslist.K2SPSList
-            Dim strMessage As String = ""
             Dim strWebServiceURL As String = ""
-            Dim arrNewDoc As New ArrayList
 
             If SharepointServerURL.Trim.EndsWith("/") = True Then
                 strWebServiceURL = SharepointServerURL.Trim() & WEBSERVICEPART
@@ -372,7 +365,7 @@ Public Class SPSUtilities
             ws.Url = strWebServiceURL
             ws.Credentials = GetCredentials(SharepointServerURL)
 
-Label1:
+RetryDelete:
             Try
                 ' Delete the files, retry it 5 times
                 count = count + 1
@@ -386,7 +379,7 @@ Label1:
             Catch ex As Exception
                 If count < 5 Then
                     Threading.Thread.Sleep(1000)
-                    GoTo Label1
+                    GoTo RetryDelete
                 Else
                     Throw New Exception(ex.Message)
                 End If
@@ -442,7 +435,7 @@ Label1:
     ''' </summary>
     Public Function DeleteTempIPFileSystemFile(ByVal FilePath As String)
         Dim count As Integer = 0
-Label1:
+RetryDelete:
         Try
             count = count + 1
             Dim InfoFile As New IO.FileInfo(FilePath)
@@ -452,7 +445,7 @@ Label1:
         Catch ex As Exception
             If count < 11 Then
                 Threading.Thread.Sleep(500)
-                GoTo Label1
+                GoTo RetryDelete
             End If
         End Try
     End Function

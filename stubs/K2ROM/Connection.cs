@@ -5,10 +5,6 @@ using System;
 
 namespace SourceCode.K2ROM
 {
-    public class ServerItem
-    {
-    }
-
     public class Connection
     {
         private string server;

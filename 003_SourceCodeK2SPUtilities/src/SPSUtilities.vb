@@ -69,7 +69,6 @@ Public Class SPSUtilities
 
     Public Function CreateTaskXML(ByVal strTitle As String, ByVal strWorkSpaceURL As String, ByVal strTaskItemURL As String, ByVal strPriority As String,
                                   ByVal IntUserID As Integer, ByVal strStatus As String, ByVal strProcessName As String, ByVal strActivityName As String) As String
-        Dim strXmlTask As String
         Dim sb As System.Text.StringBuilder = New StringBuilder
         ' The workspace link points at the site's Default.aspx, so the URL should arrive without a
         ' trailing slash.
@@ -83,9 +82,7 @@ Public Class SPSUtilities
         sb.Append("<Item Name=""Priority"" Description="""">" & System.Security.SecurityElement.Escape(strPriority) & "</Item>")
         sb.Append("<Item Name=""Assigned To"" Description="""">" & IntUserID & "</Item>")
         sb.Append("</ListItems>")
-        strXmlTask = sb.ToString()
-        sb = Nothing
-        Return strXmlTask
+        Return sb.ToString()
     End Function
 
     Public Function UpdateDocumentWithView(ByVal strXMLString As String, ByVal strView As String, ByVal strSerialNo As String, ByVal ProcInstID As Long,
@@ -289,8 +286,6 @@ Public Class SPSUtilities
     End Function
 
     Public Function GetCredentials(ByVal ServerURL As String) As System.Net.CredentialCache
-        Dim ccCredentials As New System.Net.CredentialCache
-
         If Not ServerURL.EndsWith("/") Then ServerURL = ServerURL + "/"
         ' Credentials are keyed on the site's _vti_bin/ URL, with exactly one slash before it.
         Return SourceCode.K2Utilities.GeneralMod.GetCredentials(ServerURL + "_vti_bin/")
